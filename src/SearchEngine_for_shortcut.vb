@@ -1,0 +1,234 @@
+Module SearchEngine_for_shortcut
+
+    ''' <summary>
+    ''' Walks folders breadth-first from searchLocation. Each .lnk file's arguments are read through
+    ''' WScript.Shell, and a row is added when any filter appears in them. Cancel is checked per
+    ''' file and per folder.
+    ''' </summary>
+    Public Sub start_shortcut_search(ByVal searchLocation As String, ByVal searchFilters As List(Of String), _
+                                       ByVal excludeFolders As List(Of String), ByVal includeSubFolders As Boolean, _
+                                       ByVal matchExactString As Boolean)
+
+        Dim exclude As Boolean = False
+
+        Dim directoryQueue As New Queue(Of String)
+
+
+        ' Or evaluates both sides, so searchFilters must not be Nothing even when the folder is
+        ' missing.
+        If Not My.Computer.FileSystem.DirectoryExists(searchLocation) Or searchFilters.Count = 0 Then
+
+            Return
+
+        End If
+
+        For Each searchExcludevar As String In excludeFolders
+
+            If Not String.IsNullOrEmpty(searchExcludevar) Then
+
+                If searchExcludevar.Equals(" ") Then
+
+                    Continue For
+
+                End If
+
+                ' If the start folder itself matches an exclusion, nothing is queued and nothing
+                ' is scanned.
+                If searchLocation.ToLower.Contains(searchExcludevar.ToLower) Then
+
+                    exclude = True
+
+                    Exit For
+
+                End If
+            End If
+        Next
+
+        If Not exclude Then
+
+            directoryQueue.Enqueue(searchLocation)
+
+        End If
+
+
+        ' start search from specific location
+        While directoryQueue.Count > 0
+
+            searchLocation = directoryQueue.Dequeue
+
+            p_CurrentLocation = searchLocation
+
+            ' Search for all Shortcut(*.lnk) that contain strings of searchFilters
+
+            Try
+
+                ' A folder whose files cannot be listed skips only its files. Its subfolders are
+                ' still queued below.
+                For Each directory As String In IO.Directory.GetFiles(searchLocation, "*.lnk")
+
+                    exclude = False
+
+                    If StatusOfCancel = True Then 'this help to stop search
+
+                        Exit Sub
+
+                    End If
+
+                    Try
+
+
+                        Dim shortcut_link As Object = Nothing
+
+                        Dim link_path As Object = Nothing
+
+                        Dim link_argument As String = Nothing
+
+                        Dim link_TargetPath As String = Nothing
+
+                        Dim link_Target As String = Nothing
+
+                        Dim shortcut_Name As String = Nothing
+
+                        shortcut_link = CreateObject("WScript.Shell")
+
+                        link_path = shortcut_link.CreateShortcut(directory)
+
+                        link_Target = link_path.TargetPath
+
+                        link_TargetPath = link_path.TargetPath
+
+                        link_argument = link_path.arguments
+
+                        shortcut_Name = directory
+
+                        ' Only shortcuts with arguments are tested. VB treats Nothing as an empty
+                        ' string here, so empty arguments are skipped too.
+                        If link_argument <> Nothing Then
+
+                            Dim shortcut_object As Object = CreateObject("Wscript.Shell").CreateShortcut(shortcut_Name)
+
+
+                            For Each entry As String In searchFilters
+
+                                If Not String.IsNullOrEmpty(entry) Then
+
+                                    If entry.Equals(" ") Then
+
+                                        Continue For
+
+                                    End If
+
+                                    ' Always a case-insensitive substring test. The row records
+                                    ' the filter that matched, and the first match ends the loop.
+                                    If link_argument.ToString.ToLower.Contains(entry.ToLower) Then
+
+                                        '
+                                        ' add to search result table
+                                        '
+                                        Dim details(2) As String
+
+                                        details(0) = entry
+
+                                        details(1) = "Shortcut"
+
+                                        details(2) = shortcut_Name & " : " & link_TargetPath
+
+                                        local_dataset.Tables(Table_Scan_Result_Table_name).Rows.Add(details)
+
+                                        Exit For
+
+                                    Else
+
+                                        If StatusOfCancel = True Then 'this help to stop search
+
+                                            Exit Sub
+
+
+                                        End If
+                                    End If
+                                End If
+                            Next
+
+                            shortcut_object = Nothing
+
+                        End If
+
+                        link_path = Nothing
+                        shortcut_link = Nothing
+                        link_argument = Nothing
+                        link_TargetPath = Nothing
+                        link_Target = Nothing
+                        shortcut_Name = Nothing
+
+
+                    Catch ex As Exception
+
+                    End Try
+                Next
+
+            Catch ex As Exception
+
+            End Try
+
+
+            '----------------------------------------------------------------
+
+            '
+            ' Queue all Sub-Directories that are not excluded
+            ' 
+
+            If includeSubFolders Then
+
+                Try
+
+
+                    For Each subDirectory As String In IO.Directory.GetDirectories(searchLocation)
+
+                        exclude = False
+
+
+                        If StatusOfCancel = True Then 'this help to stop search
+
+                            Exit Sub
+
+                        End If
+
+                        For Each excludeFolder As String In excludeFolders
+
+                            If Not String.IsNullOrEmpty(excludeFolder) Then
+
+                                If excludeFolder.Equals(" ") Then
+
+                                    Continue For
+
+                                End If
+
+                                ' Exclusion tests the full subfolder path, so an entry matching
+                                ' any part of it keeps that folder and everything below it out of
+                                ' the queue.
+                                If subDirectory.ToLower().Contains(excludeFolder.ToLower) Then
+
+                                    exclude = True
+
+                                    Exit For
+                                End If
+                            End If
+                        Next
+
+                        If Not exclude Then
+
+                            directoryQueue.Enqueue(subDirectory)
+
+                        End If
+
+                    Next
+                Catch ex As Exception
+
+                End Try
+
+            End If
+        End While
+
+    End Sub
+
+End Module
