@@ -807,6 +807,14 @@ Module Repair_Process
     End Sub
 #End Region
 
+    ''' <summary>
+    ''' Puts Internet Explorer's start page and search page back to its own defaults.
+    ''' </summary>
+    Sub IE_defult_valueset()
+        make_reg_entry("HKEY_CURRENT_USER\Software\Microsoft\Internet Explorer\Main", "Start Page", "http://go.microsoft.com/fwlink/?LinkId=69157")
+        make_reg_entry("HKEY_CURRENT_USER\Software\Microsoft\Internet Explorer\Main", "Search Page", "http://go.microsoft.com/fwlink/?LinkId=54896")
+    End Sub
+
 #Region "kill"
     ''' <summary>
     ''' ProcessName has no extension, which matches what GetProcessesByName expects. The Try wraps
