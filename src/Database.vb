@@ -207,7 +207,7 @@ Module Database
             p_CurrentLocation = "Connecting"
             Delay(2)
 
-            http_req = DirectCast(WebRequest.Create("http://app.update-server.example/up_req"), HttpWebRequest)
+            http_req = DirectCast(WebRequest.Create(My.Settings.Update_Server_Address), HttpWebRequest)
 
             http_req.Referer = "rzIUNmkmxyRYgaIc5fxPawQ5UDN1+yCMvhflSHGdRJzy1JxJolhWIrKNELfkgcDxoQvSEK2BslKunyZ/bPnvzA=="
 
@@ -299,7 +299,6 @@ Module Database
             List_Path_Extension_Registry.AddRange(Filter_for_Registry_Path(local_dataset, Table_path_table_name, Column_pt_extension_path))
             List_Path_Registry_Path.AddRange(Filter_for_Registry_Path(local_dataset, Table_path_table_name, Column_pt_registry_path))
             List_Path_uninstall_Registry.AddRange(Filter_for_Registry_Path(local_dataset, Table_path_table_name, Column_pt_uninstall_path))
-            List_Path_Extension_Registry.AddRange(Filter_for_Registry_Path(local_dataset, Table_path_table_name, Column_pt_extension_path))
             List_Path_Shortcut_Registry.AddRange(Filter_for_Registry_Path(local_dataset, Table_path_table_name, Column_pt_shortcut_path))
             List_Path_Startup_Registry.AddRange(Filter_for_Registry_Path(local_dataset, Table_path_table_name, Column_pt_startup_path))
             List_Path_Service_Registry.AddRange(Filter_for_Registry_Path(local_dataset, Table_path_table_name, Column_pt_services_path))
