@@ -102,8 +102,9 @@ Public Class Form1
 
         End If
 
-        ' Timer1 stops here, so the last P_Progressbar_Value may never reach the bar. That is why
-        ' a normal finish forces the bar to 100 below.
+        ' A last tick shows the final status and object count before Timer1 stops, as a fast scan
+        ' can end between two ticks. A normal finish still forces the bar to 100 below.
+        Timer1_Tick(Timer1, EventArgs.Empty)
         Timer1.Stop()
         Scan_Status = False
         Reports.Create_Scan_Logs()
@@ -547,8 +548,9 @@ Public Class Form1
 
         Dim process, path As String
         process = "Explorer.exe"
-        ' Quoted so a path with spaces reaches Explorer as one argument.
-        path = Chr(34) & Report_Directory_Path & Chr(34)
+        ' Quoted so a path with spaces reaches Explorer as one argument. The trailing backslash is
+        ' left out, as before the closing quote it would escape it.
+        path = Chr(34) & Report_Directory_Path.TrimEnd("\"c) & Chr(34)
         System.Diagnostics.Process.Start(process, path)
 
     End Sub
@@ -675,7 +677,7 @@ Public Class Form1
 
         Dim process, path As String
         process = "Explorer.exe"
-        path = Chr(34) & Report_Directory_Path & Chr(34)
+        path = Chr(34) & Report_Directory_Path.TrimEnd("\"c) & Chr(34)
         System.Diagnostics.Process.Start(process, path)
 
     End Sub
