@@ -25,6 +25,16 @@ for page in donate feedback Feedback Contactus; do
     ln -s "$here/stubs/bin/open-page" "$links/http:/www.vendor.example/$page"
 done
 
+# The browsers and the batch: Form1 starts them by a backslash path under the Program Files and
+# temp folders, both empty here. Mono looks such a name up along PATH as written, then runs it with
+# each \ turned into /.
+for entry in 'Google/Chrome/Application/chrome.exe:browser' 'Mozilla Firefox/Firefox.exe:browser' 'delete.bat:run-batch'; do
+    path=${entry%%:*}
+    mkdir -p "$links/$(dirname "$path")"
+    ln -s "$here/stubs/bin/${entry##*:}" "$links/$path"
+    ln -s "$here/stubs/bin/${entry##*:}" "$links/\\${path//\//\\}"
+done
+
 # Mono lays the forms out by their font's size: a font of the size of Microsoft Sans Serif keeps
 # the designer's layout.
 cat > "$links/fonts.conf" <<'FONTS'
