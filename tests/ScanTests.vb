@@ -32,6 +32,7 @@ Public Class ScanTests
         Directory.CreateDirectory(Path.Combine(root, "appdata", "popkwix_data"))
         Make_File(Path.Combine(root, "home", "Desktop", "Browser.lnk"), "TargetPath=/usr/bin/browser", "Arguments=http://zq-search.example/?home")
         Make_File(Path.Combine(root, "home", "Desktop", "Editor.lnk"), "TargetPath=/usr/bin/editor", "Arguments=")
+        Make_File(Path.Combine(root, "home", "Desktop", "SafeVendor", "Kept.lnk"), "TargetPath=/usr/bin/browser", "Arguments=http://zq-search.example/")
 
         Registry.CurrentUser.DeleteSubKeyTree("Software\ScanSample", False)
         Registry.CurrentUser.DeleteSubKeyTree("Software\ScanSampleExtensions", False)
