@@ -9,6 +9,8 @@ Module SearchEngine_for_shortcut
                                        ByVal excludeFolders As List(Of String), ByVal includeSubFolders As Boolean, _
                                        ByVal matchExactString As Boolean)
 
+        Dim exclude As Boolean = False
+
         Dim directoryQueue As New Queue(Of String)
 
 
@@ -20,8 +22,29 @@ Module SearchEngine_for_shortcut
 
         End If
 
-        ' If the start folder itself matches an exclusion, nothing is queued and nothing is scanned.
-        If Not Is_Excluded(searchLocation, excludeFolders) Then
+        For Each searchExcludevar As String In excludeFolders
+
+            If Not String.IsNullOrEmpty(searchExcludevar) Then
+
+                If searchExcludevar.Equals(" ") Then
+
+                    Continue For
+
+                End If
+
+                ' If the start folder itself matches an exclusion, nothing is queued and nothing
+                ' is scanned.
+                If searchLocation.ToLower.Contains(searchExcludevar.ToLower) Then
+
+                    exclude = True
+
+                    Exit For
+
+                End If
+            End If
+        Next
+
+        If Not exclude Then
 
             directoryQueue.Enqueue(searchLocation)
 
@@ -42,6 +65,8 @@ Module SearchEngine_for_shortcut
                 ' A folder whose files cannot be listed skips only its files. Its subfolders are
                 ' still queued below.
                 For Each directory As String In IO.Directory.GetFiles(searchLocation, "*.lnk")
+
+                    exclude = False
 
                     If StatusOfCancel = True Then 'this help to stop search
 
@@ -159,15 +184,38 @@ Module SearchEngine_for_shortcut
 
                     For Each subDirectory As String In IO.Directory.GetDirectories(searchLocation)
 
+                        exclude = False
+
+
                         If StatusOfCancel = True Then 'this help to stop search
 
                             Exit Sub
 
                         End If
 
-                        ' Exclusion tests the full subfolder path, so an entry matching any part
-                        ' of it keeps that folder and everything below it out of the queue.
-                        If Not Is_Excluded(subDirectory, excludeFolders) Then
+                        For Each excludeFolder As String In excludeFolders
+
+                            If Not String.IsNullOrEmpty(excludeFolder) Then
+
+                                If excludeFolder.Equals(" ") Then
+
+                                    Continue For
+
+                                End If
+
+                                ' Exclusion tests the full subfolder path, so an entry matching
+                                ' any part of it keeps that folder and everything below it out of
+                                ' the queue.
+                                If subDirectory.ToLower().Contains(excludeFolder.ToLower) Then
+
+                                    exclude = True
+
+                                    Exit For
+                                End If
+                            End If
+                        Next
+
+                        If Not exclude Then
 
                             directoryQueue.Enqueue(subDirectory)
 
