@@ -282,15 +282,15 @@ Module Repair_Process
     End Sub
 
     ''' <summary>
-    ''' Stages 3 and 4 delete recursively, and stage 5 removes only an empty directory. Exceptions
-    ''' are swallowed, so callers check existence afterwards.
+    ''' Stages 1, 3 and 4 delete recursively, and stage 5 removes only an empty directory.
+    ''' Exceptions are swallowed, so callers check existence afterwards.
     ''' </summary>
     Sub DeleteDirectory_try(ByVal dirPath As String)
         If IO.Directory.Exists(dirPath) = False Then Exit Sub
 
         '==================================== 1
         Try
-            My.Computer.FileSystem.DeleteDirectory(dirPath, CType(5, FileIO.UIOption), CType(-1, FileIO.RecycleOption))
+            My.Computer.FileSystem.DeleteDirectory(dirPath, FileIO.DeleteDirectoryOption.DeleteAllContents)
         Catch ex As Exception
         End Try
         '==================================== 2
@@ -378,8 +378,8 @@ Module Repair_Process
             RegEditGlobal.DeleteSubKeyTree(KeyName)
         Catch ex As Exception
             ' RegistryKey.ToString gives the hive-qualified key name, so the permission request
-            ' gets the full path of the subkey.
-            Get_Registry_Permission(RegEditGlobal.ToString & "\" & KeyName)
+            ' gets the full path of the subkey. A parent that never opened has nothing to ask for.
+            If RegEditGlobal Is Nothing = False Then Get_Registry_Permission(RegEditGlobal.ToString & "\" & KeyName)
             Delay(1)
         End Try
 
@@ -395,7 +395,9 @@ Module Repair_Process
         Try
 
             ' Deletion is judged by reopening the subkey. Nothing means it is gone.
-            If RegEditGlobal.OpenSubKey(KeyName, True) Is Nothing = False Then
+            Dim remainingKey As Microsoft.Win32.RegistryKey = RegEditGlobal.OpenSubKey(KeyName, True)
+            If remainingKey Is Nothing = False Then
+                remainingKey.Close()
 
                 Dim str() As String = {"Removal Failed", "Registry Key", p_CurrentLocation}
                 local_dataset.Tables(Table_Repair_Result_table_name).Rows.Add(str)
@@ -409,6 +411,7 @@ Module Repair_Process
             Dim str() As String = {"Removal Failed", "Registry Key", p_CurrentLocation}
             local_dataset.Tables(Table_Repair_Result_table_name).Rows.Add(str)
         End Try
+        If RegEditGlobal Is Nothing = False Then RegEditGlobal.Close()
 
     End Sub
 
@@ -449,7 +452,7 @@ Module Repair_Process
             ' DeleteValue throwing. A value already gone is reported as "Deleted".
             If RegEditGlobal.GetValue(valueName, Nothing) Is Nothing = False Then RegEditGlobal.DeleteValue(valueName)
         Catch ex As Exception
-            Get_Registry_Permission(RegEditGlobal.ToString)
+            If RegEditGlobal Is Nothing = False Then Get_Registry_Permission(RegEditGlobal.ToString)
             Delay(1)
         End Try
 
@@ -477,6 +480,7 @@ Module Repair_Process
             Dim str() As String = {"Removal Failed", "Registry Value Name", p_CurrentLocation}
             local_dataset.Tables(Table_Repair_Result_table_name).Rows.Add(str)
         End Try
+        If RegEditGlobal Is Nothing = False Then RegEditGlobal.Close()
     End Sub
 
     ''' <summary>
@@ -531,7 +535,7 @@ Module Repair_Process
             If RegEditGlobal.GetValue(valuename_of_valuedata) = ValueData Then
 
                 Get_Registry_Permission(RegEditGlobal.ToString)
-                RegEditGlobal.SetValue(valuename_of_valuedata, "", Microsoft.Win32.RegistryValueKind.None)
+                RegEditGlobal.SetValue(valuename_of_valuedata, "", Microsoft.Win32.RegistryValueKind.String)
             End If
         Catch
         End Try
@@ -554,6 +558,7 @@ Module Repair_Process
             Dim str() As String = {"Removal Failed", "Registry Value Data", p_CurrentLocation}
             local_dataset.Tables(Table_Repair_Result_table_name).Rows.Add(str)
         End Try
+        If RegEditGlobal Is Nothing = False Then RegEditGlobal.Close()
     End Sub
 
 #End Region

@@ -10,7 +10,7 @@ Public Class CleanTests
 
     ''' <summary>
     ''' Repair_Process.main on a checked list holding each type of finding, in the forms the scan
-    ''' writes them.
+    ''' writes them; rows whose key is missing (or went with a key removed before) fail alone.
     ''' </summary>
     <Fact>
     Public Sub Cleaning_removes_the_checked_findings_and_repairs_the_shortcut()
@@ -37,12 +37,14 @@ Public Class CleanTests
             .Add("AdwFolder", "Folder", root)
             .Add("http://zq-search.example/start", "Registry Value Data", "HKEY_CURRENT_USER\software\cleansample\settings\ ->> HomePage")
             .Add("Bad", "Registry Value Name", "HKEY_CURRENT_USER\software\cleansample\settings\")
+            .Add("Gone", "Registry Value Name", "HKEY_CURRENT_USER\software\cleansample\missing\")
             .Add("bad", "Registry Key", "HKEY_CURRENT_USER\software\cleansample\")
+            .Add("deeper", "Registry Key", "HKEY_CURRENT_USER\software\cleansample\bad\")
         End With
 
         Repair_Process.main()
 
-        Assert.Equal(New String() {"Deleted | File", "Repaired | Shortcut", "Deleted | Folder", "Deleted | Registry Value Data", "Deleted | Registry Value Name", "Deleted | Registry Key"}, Repair_Results())
+        Assert.Equal(New String() {"Deleted | File", "Repaired | Shortcut", "Deleted | Folder", "Deleted | Registry Value Data", "Deleted | Registry Value Name", "Removal Failed | Registry Value Name", "Deleted | Registry Key", "Removal Failed | Registry Key"}, Repair_Results())
         Assert.False(File.Exists(Path.Combine(root, "adware.dll")))
         Assert.True(File.Exists(Path.Combine(root, "kept.dll")))
         Assert.False(Directory.Exists(Path.Combine(root, "AdwFolder")))
