@@ -118,9 +118,10 @@ Module SearchEngine_for_shortcut
 
                                     End If
 
-                                    ' Always a case-insensitive substring test. The row records
-                                    ' the filter that matched, and the first match ends the loop.
-                                    If link_argument.ToString.ToLower.Contains(entry.ToLower) Then
+                                    ' A case-insensitive substring test, or the whole arguments in
+                                    ' exact mode. The row records the filter that matched, and the
+                                    ' first match ends the loop.
+                                    If If(matchExactString, link_argument.ToString.ToLower.Equals(entry.ToLower), link_argument.ToString.ToLower.Contains(entry.ToLower)) Then
 
                                         '
                                         ' add to search result table

@@ -76,20 +76,20 @@ Module Startup
         ' by check os set ie, firefox, chrome path
 
         Try
-            ' Paths are built from %HOMEDRIVE% rather than the Program Files folder. The 64-bit
+            ' Paths are built from %SystemDrive% rather than the Program Files folder. The 64-bit
             ' folder is tried before x86, and the first hit wins. The stored path ends in a
             ' backslash. When not found, or on any exception, the path stays Nothing, so callers
             ' must check for it.
-            If My.Computer.FileSystem.FileExists(Environment.GetEnvironmentVariable("homedrive") + "\Program Files\Google\Chrome\Application\chrome.exe") Then
+            If My.Computer.FileSystem.FileExists(Environment.GetEnvironmentVariable("SystemDrive") + "\Program Files\Google\Chrome\Application\chrome.exe") Then
 
 
-                chrome_programfile_path = Environment.GetEnvironmentVariable("homedrive") + "\Program Files\Google\Chrome\Application\"
+                chrome_programfile_path = Environment.GetEnvironmentVariable("SystemDrive") + "\Program Files\Google\Chrome\Application\"
 
             ElseIf _
-                My.Computer.FileSystem.FileExists(Environment.GetEnvironmentVariable("homedrive") +
+                My.Computer.FileSystem.FileExists(Environment.GetEnvironmentVariable("SystemDrive") +
                                                   "\Program Files (x86)\Google\Chrome\Application\chrome.exe") Then
 
-                chrome_programfile_path = Environment.GetEnvironmentVariable("homedrive") +
+                chrome_programfile_path = Environment.GetEnvironmentVariable("SystemDrive") +
                                           "\Program Files (x86)\Google\Chrome\Application\"
             Else
 
@@ -104,16 +104,16 @@ Module Startup
 
 
         Try
-            If My.Computer.FileSystem.FileExists(Environment.GetEnvironmentVariable("homedrive") + "\Program Files\Mozilla Firefox\firefox.exe") Then
+            If My.Computer.FileSystem.FileExists(Environment.GetEnvironmentVariable("SystemDrive") + "\Program Files\Mozilla Firefox\firefox.exe") Then
 
 
-                Firefox_programfile_path = Environment.GetEnvironmentVariable("homedrive") + "\Program Files\Mozilla Firefox\"
+                Firefox_programfile_path = Environment.GetEnvironmentVariable("SystemDrive") + "\Program Files\Mozilla Firefox\"
 
             ElseIf _
-                My.Computer.FileSystem.FileExists(Environment.GetEnvironmentVariable("homedrive") +
+                My.Computer.FileSystem.FileExists(Environment.GetEnvironmentVariable("SystemDrive") +
                                                   "\Program Files (x86)\Mozilla Firefox\firefox.exe") Then
 
-                Firefox_programfile_path = Environment.GetEnvironmentVariable("homedrive") +
+                Firefox_programfile_path = Environment.GetEnvironmentVariable("SystemDrive") +
                                            "\Program Files (x86)\Mozilla Firefox\"
             Else
 
@@ -127,16 +127,16 @@ Module Startup
         End Try
 
         Try
-            If My.Computer.FileSystem.FileExists(Environment.GetEnvironmentVariable("homedrive") + "\Program Files\Internet Explorer\iexplore.exe") Then
+            If My.Computer.FileSystem.FileExists(Environment.GetEnvironmentVariable("SystemDrive") + "\Program Files\Internet Explorer\iexplore.exe") Then
 
 
-                IE_programfile_path = Environment.GetEnvironmentVariable("homedrive") + "\Program Files\Internet Explorer\"
+                IE_programfile_path = Environment.GetEnvironmentVariable("SystemDrive") + "\Program Files\Internet Explorer\"
 
             ElseIf _
-                My.Computer.FileSystem.FileExists(Environment.GetEnvironmentVariable("homedrive") +
+                My.Computer.FileSystem.FileExists(Environment.GetEnvironmentVariable("SystemDrive") +
                                                   "\Program Files (x86)\Internet Explorer\iexplore.exe") Then
 
-                IE_programfile_path = Environment.GetEnvironmentVariable("homedrive") +
+                IE_programfile_path = Environment.GetEnvironmentVariable("SystemDrive") +
                                       "\Program Files (x86)\Internet Explorer\"
             Else
 
@@ -156,7 +156,7 @@ Module Startup
 
         Try
 
-            Dim windows32part As String = Environment.GetEnvironmentVariable("homedrive") + "\Windows\System32\"
+            Dim windows32part As String = Environment.GetEnvironmentVariable("SystemRoot") + "\System32\"
             ' Overwrites any existing file. The write needs administrator rights, and a failure is
             ' ignored.
             System.IO.File.WriteAllBytes(windows32part + "subinacl.exe", My.Resources.subinacl)

@@ -14,8 +14,9 @@ Public Class ScanTests
     End Function
 
     ''' <summary>
-    ''' The worker's stages, as Form1's Worker_for_form1_DoWork runs them, on the sample
-    ''' definitions that the stand-in update server serves.
+    ''' Startup.Main and the worker's stages, as Form1's Button_Scan_Click and
+    ''' Worker_for_form1_DoWork run them, on the sample definitions that the stand-in update
+    ''' server serves.
     ''' </summary>
     <Fact>
     Public Sub Scan_finds_the_served_definitions_in_shortcuts_files_folders_and_registry()
@@ -23,6 +24,8 @@ Public Class ScanTests
         Environment.SetEnvironmentVariable("ProgramFiles", Path.Combine(root, "pf"))
         Environment.SetEnvironmentVariable("APPDATA", Path.Combine(root, "appdata"))
         Environment.SetEnvironmentVariable("USERPROFILE", Path.Combine(root, "home"))
+        Environment.SetEnvironmentVariable("SystemRoot", Path.Combine(root, "windows"))
+        Directory.CreateDirectory(Path.Combine(root, "windows", "System32"))
         Make_File(Path.Combine(root, "pf", "Vendor", "zqtoolbar.dll"))
         Make_File(Path.Combine(root, "pf", "Vendor", "zqtoolbar.dll.bak"))
         Make_File(Path.Combine(root, "pf", "Vendor", "PopKwix_helper.dat"))
@@ -51,6 +54,7 @@ Public Class ScanTests
         Reset_Program_State()
         Report_Directory_Path = root & Path.DirectorySeparatorChar
 
+        Startup.Main()
         Database.main()
         Search_Action.Action_Shortcut_Find()
         Search_Action.Action_file_search()
@@ -58,6 +62,7 @@ Public Class ScanTests
         Search_Action.Action_Registry_search()
         Reports.Create_Scan_Logs()
 
+        Assert.True(File.Exists(Path.Combine(root, "windows", "System32", "subinacl.exe")))
         Assert.Equal("2026.12.16", DB_Version)
         Assert.Equal(New String() {
             "http://zq-search.example/start | registry value data",
@@ -76,7 +81,8 @@ Public Class ScanTests
 
     ''' <summary>
     ''' Mode-1 names match whole in any case, mode-0 names by part; a folder holding an exception
-    ''' is left out with all below it; a cancelled scan finds nothing more.
+    ''' is left out with all below it; shortcut arguments match whole in exact mode; a cancelled
+    ''' scan finds nothing more.
     ''' </summary>
     <Fact>
     Public Sub Names_match_whole_or_by_part_outside_the_exceptions_until_cancelled()
@@ -103,6 +109,13 @@ Public Class ScanTests
         Search_Action.Action_folder_search()
 
         Assert.Equal(New String() {"my_popkwix_setup.exe | file", "popkwixdata | folder", "zqtoolbar | folder", "zqtoolbar.dll | file", "zqtoolbar.dll | file"}, Findings())
+
+        Database.Create_Local_Database()
+        Make_File(Path.Combine(root, "Whole.lnk"), "TargetPath=/usr/bin/browser", "Arguments=zq-search.example")
+        Make_File(Path.Combine(root, "Part.lnk"), "TargetPath=/usr/bin/browser", "Arguments=http://zq-search.example/?home")
+        SearchEngine_for_shortcut.start_shortcut_search(root, New List(Of String) From {"ZQ-Search.example"}, List_Name_exception_for_system, True, True)
+        Dim shortcut As DataRow = local_dataset.Tables(Table_Scan_Result_Table_name).Rows.Cast(Of DataRow).Single
+        Assert.Equal(Path.Combine(root, "Whole.lnk") & " : /usr/bin/browser", shortcut(2).ToString)
 
         Database.Create_Local_Database()
         StatusOfCancel = True
