@@ -231,6 +231,10 @@ Module Database
             p_CurrentLocation = "Failed"
             TryagainDisclaimer()
 
+        Finally
+            If Not http_response Is Nothing Then
+                http_response.Close()
+            End If
         End Try
 
 
@@ -569,10 +573,10 @@ Module Database
 
             Next
 
+            p_CurrentLocation = "Updated"
         Catch ex As Exception
             p_CurrentLocation = "Failed."
         End Try
-        p_CurrentLocation = "Updated"
         Return List_files
     End Function
 

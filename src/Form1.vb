@@ -138,10 +138,9 @@ Public Class Form1
             If (local_dataset.Tables(Database.Table_Scan_Result_Table_name).Rows.Count > 0) Then
                 Label_Objects_Found1.ForeColor = Color.Red
                 Label_objects_found2.ForeColor = Color.Red
-                ' Or-ing Bold into the current style leaves an already bold font unchanged, so
-                ' repeating this every tick is harmless.
-                Label_Objects_Found1.Font = New Font(Label_Objects_Found1.Font, Label_Objects_Found1.Font.Style Or FontStyle.Bold)
-                Label_objects_found2.Font = New Font(Label_objects_found2.Font, Label_objects_found2.Font.Style Or FontStyle.Bold)
+                ' A bold font is made once; making one on every tick would pile up font handles.
+                If Not Label_Objects_Found1.Font.Bold Then Label_Objects_Found1.Font = New Font(Label_Objects_Found1.Font, Label_Objects_Found1.Font.Style Or FontStyle.Bold)
+                If Not Label_objects_found2.Font.Bold Then Label_objects_found2.Font = New Font(Label_objects_found2.Font, Label_objects_found2.Font.Style Or FontStyle.Bold)
             End If
         Catch ex As Exception
         End Try
