@@ -428,7 +428,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub Button_Finish_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Next_on_cleaning.Click
+    Private Sub Button_Next_on_cleaning_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Next_on_cleaning.Click
 
         Panel_browser_reset.BringToFront()
 
