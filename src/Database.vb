@@ -190,15 +190,9 @@ Module Database
 
     Sub Start_connection()
         Scan_Status = True
-        Dim xmldoc As XmlDocument
         Dim http_req As HttpWebRequest = Nothing
         Dim http_response As HttpWebResponse = Nothing
 
-        Dim stream_ As IO.Stream
-        Dim StrContent As String
-        Dim List_keywords As New List(Of String)
-
-        xmldoc = New XmlDocument
         If StatusOfCancel = True Then
             Exit Sub
         End If
@@ -371,7 +365,7 @@ Module Database
     End Sub
 
 
-    Function FetchKeywordsfromXML(ByVal Rest As HttpWebResponse) As DataSet
+    Function FetchKeywordsfromXML(ByVal http_response As HttpWebResponse) As DataSet
         If StatusOfCancel = True Then
             Return Nothing
         End If
@@ -382,7 +376,7 @@ Module Database
 
             Dim xmlDoc As New XmlDocument()
             xmlDoc.XmlResolver = Nothing
-            xmlDoc.Load(Rest.GetResponseStream())
+            xmlDoc.Load(http_response.GetResponseStream())
 
             Dim xmlParent As XmlNodeList = xmlDoc.GetElementsByTagName("item")
             Dim i As Integer
@@ -390,20 +384,20 @@ Module Database
             For i = 0 To xmlParent.Count - 1
                 If xmlParent(i).ParentNode.Name = Table_virus_table_name Then
                     Dim array(0 To 13) As String
-                    Dim Item_uid As String = New String("")
-                    Dim Item_adware_name As String = New String("")
-                    Dim Item_type1 As String = New String("")
-                    Dim Item_folder_name As String = New String("")
-                    Dim Item_folder_mode As String = New String("")
-                    Dim Item_file_name As String = New String("")
-                    Dim Item_file_mode As String = New String("")
-                    Dim Item_common_name As String = New String("")
-                    Dim Item_url As String = New String("")
-                    Dim Item_extension As String = New String("")
-                    Dim Item_task As String = New String("")
-                    Dim Item_startup As String = New String("")
-                    Dim Item_uninstall As String = New String("")
-                    Dim Item_services As String = New String("")
+                    Dim Item_uid As String = String.Empty
+                    Dim Item_adware_name As String = String.Empty
+                    Dim Item_type1 As String = String.Empty
+                    Dim Item_folder_name As String = String.Empty
+                    Dim Item_folder_mode As String = String.Empty
+                    Dim Item_file_name As String = String.Empty
+                    Dim Item_file_mode As String = String.Empty
+                    Dim Item_common_name As String = String.Empty
+                    Dim Item_url As String = String.Empty
+                    Dim Item_extension As String = String.Empty
+                    Dim Item_task As String = String.Empty
+                    Dim Item_startup As String = String.Empty
+                    Dim Item_uninstall As String = String.Empty
+                    Dim Item_services As String = String.Empty
 
                     For j = 0 To xmlParent(i).ChildNodes.Count - 1
                         If xmlParent(i).ChildNodes(j).Name = Column_vt_uid Then
@@ -481,16 +475,16 @@ Module Database
 
                 If xmlParent(i).ParentNode.Name = Table_path_table_name Then
                     Dim array(0 To 9) As String
-                    Dim Item_uid As String = New String("")
-                    Dim Item_program_path As String = New String("")
-                    Dim Item_usersprofile_path As String = New String("")
-                    Dim Item_registry_path As String = New String("")
-                    Dim Item_uninstall_path As String = New String("")
-                    Dim Item_extension_path As String = New String("")
-                    Dim Item_shortcut_path As String = New String("")
-                    Dim Item_startup_path As String = New String("")
-                    Dim Item_services_path As String = New String("")
-                    Dim Item_junk_path As String = New String("")
+                    Dim Item_uid As String = String.Empty
+                    Dim Item_program_path As String = String.Empty
+                    Dim Item_usersprofile_path As String = String.Empty
+                    Dim Item_registry_path As String = String.Empty
+                    Dim Item_uninstall_path As String = String.Empty
+                    Dim Item_extension_path As String = String.Empty
+                    Dim Item_shortcut_path As String = String.Empty
+                    Dim Item_startup_path As String = String.Empty
+                    Dim Item_services_path As String = String.Empty
+                    Dim Item_junk_path As String = String.Empty
 
                     For j = 0 To xmlParent(i).ChildNodes.Count - 1
 
@@ -541,10 +535,10 @@ Module Database
 
                 If xmlParent(i).ParentNode.Name = Table_exception_table_name Then
                     Dim array(0 To 3) As String
-                    Dim Item_uid As String = New String("")
-                    Dim Item_exception_name_for_system As String = New String("")
-                    Dim Item_exception_name_for_register As String = New String("")
-                    Dim Item_exception_name_for_process As String = New String("")
+                    Dim Item_uid As String = String.Empty
+                    Dim Item_exception_name_for_system As String = String.Empty
+                    Dim Item_exception_name_for_register As String = String.Empty
+                    Dim Item_exception_name_for_process As String = String.Empty
 
 
                     For j = 0 To xmlParent(i).ChildNodes.Count - 1
@@ -583,7 +577,6 @@ Module Database
     Function Filter_as_query(ByVal ds As DataSet, ByVal table_name As String, ByVal qryString As String, ByVal get_clm_in_array As String) As List(Of String)
         'checking arry 
         Dim List_files As New List(Of String)
-        Dim col_count As Integer = ds.Tables(0).Columns.Count
 
         Dim dylocal As New DataSet
         Dim dt As DataTable
@@ -593,8 +586,6 @@ Module Database
         ds.Tables(table_name).DefaultView.RowFilter = qryString     ' Query to get data.
         dt = local_dataset.Tables(table_name).DefaultView.ToTable()
         dylocal.Tables.Add(dt)
-        Dim column_index As Integer
-        Dim row_index As Integer
 
         For i = 0 To dylocal.Tables(0).Columns.Count - 1
 
@@ -619,12 +610,7 @@ Module Database
     Function Filter_for_Folder_Path(ByVal ds As DataSet, ByVal table_name As String, ByVal get_clm_in_array As String) As List(Of String)
         'checking arry 
         Dim List_files As New List(Of String)
-        Dim col_count As Integer = ds.Tables(table_name).Columns.Count
-        Dim dylocal As New DataSet
         List_files.Clear()
-        dylocal.Tables.Clear()
-        Dim column_index As Integer
-        Dim row_index As Integer
 
         For i = 0 To ds.Tables(table_name).Columns.Count - 1
             If ds.Tables(table_name).Columns(i).ColumnName = get_clm_in_array Then
@@ -632,22 +618,22 @@ Module Database
                 For j = 0 To ds.Tables(table_name).Rows.Count - 1
                     If ds.Tables(table_name).Rows(j).Item(i).ToString <> Nothing Then
 
-                        Dim val1 As String = String.Empty
-                        Dim val2 As String = String.Empty
+                        Dim variable_string As String = String.Empty
+                        Dim subfolder_string As String = String.Empty
 
-                        val1 = LeftOf(ds.Tables(table_name).Rows(j).Item(i).ToString, "-->>")
-                        val2 = RightOf(ds.Tables(table_name).Rows(j).Item(i).ToString, "-->>")
+                        variable_string = LeftOf(ds.Tables(table_name).Rows(j).Item(i).ToString, "-->>")
+                        subfolder_string = RightOf(ds.Tables(table_name).Rows(j).Item(i).ToString, "-->>")
 
-                        Dim Folder_path As String = Environment.GetEnvironmentVariable(val1)
-                        Dim registryPathProgramFiles As String = Nothing
+                        Dim Folder_path As String = Environment.GetEnvironmentVariable(variable_string)
+                        Dim Full_folder_path As String = Nothing
 
                         If Folder_path <> Nothing Then
-                            registryPathProgramFiles = Folder_path & "\" & val2
+                            Full_folder_path = Folder_path & "\" & subfolder_string
                         End If
 
-                        If My.Computer.FileSystem.DirectoryExists(registryPathProgramFiles) = True Then
+                        If My.Computer.FileSystem.DirectoryExists(Full_folder_path) = True Then
 
-                            List_files.Add(registryPathProgramFiles.ToString)
+                            List_files.Add(Full_folder_path)
 
                         End If
 
@@ -667,12 +653,6 @@ Module Database
         'checking arry 
         Dim List_Registry_key_path As New List(Of RegistryKey)
         List_Registry_key_path.Clear()
-        Dim col_count As Integer = ds.Tables(table_name).Columns.Count
-        Dim dylocal As New DataSet
-
-        dylocal.Tables.Clear()
-        Dim column_index As Integer
-        Dim row_index As Integer
 
         For i = 0 To ds.Tables(table_name).Columns.Count - 1
             If ds.Tables(table_name).Columns(i).ColumnName = get_clm_in_array Then
