@@ -8,21 +8,21 @@ Module Repair_Process
     ''' </summary>
     Sub main()
 
-        Dim myexceptionlist As New List(Of String) From {"iexplore", "Chrome", "firefox", "opera", "safari"}
+        Dim browser_list As New List(Of String) From {"iexplore", "Chrome", "firefox", "opera", "safari"}
 
         Dim AllProcessList As Process() = Process.GetProcesses
 
-        For Each Processes In AllProcessList
-            For Each AprocessWhichIsToRunOrIgnore As String In myexceptionlist
+        For Each oneProcess In AllProcessList
+            For Each browser_name As String In browser_list
                 Try
                     ' Matching is a substring test on the lower-cased name, so any process whose
                     ' name merely contains "chrome" is closed too. ProcessName throws for a
                     ' process that has already exited, so the per-pair Try keeps one such process
                     ' from ending the scan.
-                    If Processes.ProcessName.ToLower.ToString.Contains(AprocessWhichIsToRunOrIgnore.ToLower) Then
+                    If oneProcess.ProcessName.ToLower.Contains(browser_name.ToLower) Then
                         ' killtask kills by exact name, so every instance with that name goes, not
                         ' only this one.
-                        killtask(Processes.ProcessName)
+                        killtask(oneProcess.ProcessName)
                     End If
                 Catch ex As Exception
 
@@ -342,17 +342,17 @@ Module Repair_Process
 
         Dim RegEditOpen As Microsoft.Win32.RegistryKey = Nothing
         Dim RegPath As String = String.Empty
-        Dim restofpath As String = String.Empty
+        Dim hive_name As String = String.Empty
         Dim RegEditGlobal As Microsoft.Win32.RegistryKey = Nothing
 
         '==================================== 1
         Try
 
-            restofpath = String.Empty
-            restofpath = SearchEngine_for_registry.LeftOf(FullPath, "\")
+            hive_name = String.Empty
+            hive_name = SearchEngine_for_registry.LeftOf(FullPath, "\")
             RegPath = SearchEngine_for_registry.RightOf(FullPath, "\")
 
-            Select Case restofpath
+            Select Case hive_name
                 Case "HKEY_CLASSES_ROOT" : RegEditOpen = Microsoft.Win32.Registry.ClassesRoot
                 Case "HKEY_CURRENT_USER" : RegEditOpen = Microsoft.Win32.Registry.CurrentUser
                 Case "HKEY_LOCAL_MACHINE" : RegEditOpen = Microsoft.Win32.Registry.LocalMachine
@@ -420,18 +420,18 @@ Module Repair_Process
         p_Current_Status = "Removing Registry Value Names"
         Dim RegEditOpen As Microsoft.Win32.RegistryKey = Nothing
         Dim RegPath As String = String.Empty
-        Dim restofpath As String = String.Empty
+        Dim hive_name As String = String.Empty
         Dim RegEditGlobal As Microsoft.Win32.RegistryKey = Nothing
 
 
         '==================================== 1
         Try
 
-            restofpath = String.Empty
-            restofpath = SearchEngine_for_registry.LeftOf(FullPath, "\")
+            hive_name = String.Empty
+            hive_name = SearchEngine_for_registry.LeftOf(FullPath, "\")
             RegPath = SearchEngine_for_registry.RightOf(FullPath, "\")
 
-            Select Case restofpath
+            Select Case hive_name
                 Case "HKEY_CLASSES_ROOT" : RegEditOpen = Microsoft.Win32.Registry.ClassesRoot
                 Case "HKEY_CURRENT_USER" : RegEditOpen = Microsoft.Win32.Registry.CurrentUser
                 Case "HKEY_LOCAL_MACHINE" : RegEditOpen = Microsoft.Win32.Registry.LocalMachine
@@ -492,7 +492,7 @@ Module Repair_Process
         p_Current_Status = "Removing Registry Value Data"
         Dim RegEditOpen As Microsoft.Win32.RegistryKey = Nothing
         Dim RegPath As String = String.Empty
-        Dim restofpath As String = String.Empty
+        Dim hive_name As String = String.Empty
         Dim RegEditGlobal As Microsoft.Win32.RegistryKey = Nothing
 
 
@@ -504,11 +504,11 @@ Module Repair_Process
         '==================================== 1
         Try
 
-            restofpath = String.Empty
-            restofpath = SearchEngine_for_registry.LeftOf(RegPath_w_valuename, "\")
+            hive_name = String.Empty
+            hive_name = SearchEngine_for_registry.LeftOf(RegPath_w_valuename, "\")
             RegPath = SearchEngine_for_registry.RightOf(RegPath_w_valuename, "\")
 
-            Select Case restofpath
+            Select Case hive_name
                 Case "HKEY_CLASSES_ROOT" : RegEditOpen = Microsoft.Win32.Registry.ClassesRoot
                 Case "HKEY_CURRENT_USER" : RegEditOpen = Microsoft.Win32.Registry.CurrentUser
                 Case "HKEY_LOCAL_MACHINE" : RegEditOpen = Microsoft.Win32.Registry.LocalMachine
@@ -647,7 +647,7 @@ Module Repair_Process
                 fSecurity.RemoveAccessRule(sar)
             Next
 
-            fSecurity.AddAccessRule(New System.Security.AccessControl.FileSystemAccessRule((Convert.ToString(domainName) + "\") + Convert.ToString(userName), System.Security.AccessControl.FileSystemRights.FullControl, System.Security.AccessControl.AccessControlType.Allow))
+            fSecurity.AddAccessRule(New System.Security.AccessControl.FileSystemAccessRule(domainName + "\" + userName, System.Security.AccessControl.FileSystemRights.FullControl, System.Security.AccessControl.AccessControlType.Allow))
             fSecurity.AddAccessRule(New System.Security.AccessControl.FileSystemAccessRule("Authenticated Users", System.Security.AccessControl.FileSystemRights.Delete, System.Security.AccessControl.AccessControlType.Allow))
 
             fSecurity.SetOwner(New System.Security.Principal.NTAccount(domainName, userName))
@@ -676,7 +676,7 @@ Module Repair_Process
                 dirSecurity.RemoveAccessRule(sar)
             Next
 
-            dirSecurity.AddAccessRule(New System.Security.AccessControl.FileSystemAccessRule((Convert.ToString(domainName) + "\") + Convert.ToString(userName), System.Security.AccessControl.FileSystemRights.FullControl, System.Security.AccessControl.AccessControlType.Allow))
+            dirSecurity.AddAccessRule(New System.Security.AccessControl.FileSystemAccessRule(domainName + "\" + userName, System.Security.AccessControl.FileSystemRights.FullControl, System.Security.AccessControl.AccessControlType.Allow))
             dirSecurity.AddAccessRule(New System.Security.AccessControl.FileSystemAccessRule("Authenticated Users", System.Security.AccessControl.FileSystemRights.Delete, System.Security.AccessControl.AccessControlType.Allow))
 
             dirSecurity.SetOwner(New System.Security.Principal.NTAccount(domainName, userName))
@@ -704,7 +704,7 @@ Module Repair_Process
                 keySecurity.RemoveAccessRule(sar)
             Next
 
-            keySecurity.AddAccessRule(New System.Security.AccessControl.RegistryAccessRule((Convert.ToString(domainName) + "\") + Convert.ToString(userName), System.Security.AccessControl.FileSystemRights.FullControl, System.Security.AccessControl.AccessControlType.Allow))
+            keySecurity.AddAccessRule(New System.Security.AccessControl.RegistryAccessRule(domainName + "\" + userName, System.Security.AccessControl.FileSystemRights.FullControl, System.Security.AccessControl.AccessControlType.Allow))
             keySecurity.AddAccessRule(New System.Security.AccessControl.RegistryAccessRule("Authenticated Users", System.Security.AccessControl.RegistryRights.Delete, System.Security.AccessControl.AccessControlType.Allow))
             keySecurity.SetOwner(New System.Security.Principal.NTAccount(domainName, userName))
 
@@ -770,8 +770,8 @@ Module Repair_Process
                 For Each eachsubfolderinfolder As String In Find_Folders.folderfoundfullpath
                     Try
 
-                        Dim myfile As New System.IO.DirectoryInfo(eachsubfolderinfolder)
-                        myfile.Delete(True)
+                        Dim myfolder As New System.IO.DirectoryInfo(eachsubfolderinfolder)
+                        myfolder.Delete(True)
                     Catch ex As Exception
 
                     End Try
@@ -782,8 +782,8 @@ Module Repair_Process
                         Try
                             Get_Folder_Permission(eachsubfolderinfolder)
                             set_folder_attrib(eachsubfolderinfolder)
-                            Dim myfile As New System.IO.DirectoryInfo(eachsubfolderinfolder)
-                            myfile.Delete(True)
+                            Dim myfolder As New System.IO.DirectoryInfo(eachsubfolderinfolder)
+                            myfolder.Delete(True)
                         Catch ex As Exception
 
                         End Try
@@ -828,7 +828,7 @@ Module Repair_Process
     Private Sub killtask(ByVal processname As String)
         Try
             Dim proc() As System.Diagnostics.Process
-            proc = System.Diagnostics.Process.GetProcessesByName(processname.ToString)
+            proc = System.Diagnostics.Process.GetProcessesByName(processname)
             For Each oneProcess In proc
                 oneProcess.Kill()
             Next

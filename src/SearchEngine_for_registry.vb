@@ -431,7 +431,7 @@ Module SearchEngine_for_registry
 
 
             ' set permissions
-            registrySecurity.AddAccessRule(New RegistryAccessRule(Convert.ToString(domainName) & "\" & Convert.ToString(userName), CType(FileSystemRights.FullControl, RegistryRights), AccessControlType.Allow))
+            registrySecurity.AddAccessRule(New RegistryAccessRule(domainName & "\" & userName, CType(FileSystemRights.FullControl, RegistryRights), AccessControlType.Allow))
 
             registrySecurity.AddAccessRule(New RegistryAccessRule("Authenticated Users", RegistryRights.Delete, AccessControlType.Allow))
 
