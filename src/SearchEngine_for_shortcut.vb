@@ -64,7 +64,7 @@ Module SearchEngine_for_shortcut
 
                 ' A folder whose files cannot be listed skips only its files. Its subfolders are
                 ' still queued below.
-                For Each directory As String In IO.Directory.GetFiles(searchLocation, "*.lnk")
+                For Each shortcut_file As String In IO.Directory.GetFiles(searchLocation, "*.lnk")
 
                     exclude = False
 
@@ -77,36 +77,29 @@ Module SearchEngine_for_shortcut
                     Try
 
 
-                        Dim shortcut_link As Object = Nothing
+                        Dim shell_object As Object = Nothing
 
-                        Dim link_path As Object = Nothing
+                        Dim link_object As Object = Nothing
 
                         Dim link_argument As String = Nothing
 
                         Dim link_TargetPath As String = Nothing
 
-                        Dim link_Target As String = Nothing
-
                         Dim shortcut_Name As String = Nothing
 
-                        shortcut_link = CreateObject("WScript.Shell")
+                        shell_object = CreateObject("WScript.Shell")
 
-                        link_path = shortcut_link.CreateShortcut(directory)
+                        link_object = shell_object.CreateShortcut(shortcut_file)
 
-                        link_Target = link_path.TargetPath
+                        link_TargetPath = link_object.TargetPath
 
-                        link_TargetPath = link_path.TargetPath
+                        link_argument = link_object.arguments
 
-                        link_argument = link_path.arguments
-
-                        shortcut_Name = directory
+                        shortcut_Name = shortcut_file
 
                         ' Only shortcuts with arguments are tested. VB treats Nothing as an empty
                         ' string here, so empty arguments are skipped too.
                         If link_argument <> Nothing Then
-
-                            Dim shortcut_object As Object = CreateObject("Wscript.Shell").CreateShortcut(shortcut_Name)
-
 
                             For Each entry As String In searchFilters
 
@@ -121,7 +114,7 @@ Module SearchEngine_for_shortcut
                                     ' A case-insensitive substring test, or the whole arguments in
                                     ' exact mode. The row records the filter that matched, and the
                                     ' first match ends the loop.
-                                    If If(matchExactString, link_argument.ToString.ToLower.Equals(entry.ToLower), link_argument.ToString.ToLower.Contains(entry.ToLower)) Then
+                                    If If(matchExactString, link_argument.ToLower.Equals(entry.ToLower), link_argument.ToLower.Contains(entry.ToLower)) Then
 
                                         '
                                         ' add to search result table
@@ -150,15 +143,12 @@ Module SearchEngine_for_shortcut
                                 End If
                             Next
 
-                            shortcut_object = Nothing
-
                         End If
 
-                        link_path = Nothing
-                        shortcut_link = Nothing
+                        link_object = Nothing
+                        shell_object = Nothing
                         link_argument = Nothing
                         link_TargetPath = Nothing
-                        link_Target = Nothing
                         shortcut_Name = Nothing
 
 
